@@ -341,3 +341,21 @@ Public Class QTag
         Return tag
     End Function
 End Class
+Public Class QMenu
+    'Builds the tagged items of the context menus
+    Public Shared Function Item(ByVal sText As String, ByVal iEnum As Integer, ByVal oValue As Object, ByVal handler As EventHandler, Optional ByVal bChecked As Boolean = False) As ToolStripMenuItem
+        Dim menuItem As New ToolStripMenuItem(sText, Nothing, handler)
+        menuItem.Tag = New QTag(iEnum, oValue)
+        menuItem.Checked = bChecked
+        Return menuItem
+    End Function
+    'The standard colours, the current one checked, then Custom... which opens the colour dialog when read
+    Public Shared Function ColorItems(ByVal sText As String, ByVal iEnum As Integer, ByVal current As Color, ByVal handler As EventHandler) As ToolStripMenuItem
+        Dim menuColors As New ToolStripMenuItem(sText)
+        For Each qc As QColor In QColors.StandardColors
+            menuColors.DropDownItems.Add(Item(qc.Name, iEnum, qc, handler, qc.Color.ToArgb = current.ToArgb))
+        Next
+        menuColors.DropDownItems.Add(Item("Custom...", iEnum, New QColor(current, True), handler))
+        Return menuColors
+    End Function
+End Class

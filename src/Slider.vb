@@ -16,6 +16,25 @@ Public Class Slider
     Public Event ThumbMoved()
 
     ''' <summary>
+    ''' The thumb starts at the left end with its tip on the thumb's height; the control's own
+    ''' mouse events drag it.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+        _thumbwidth = 10
+        _thumbheight = 16
+        _points = New Point(4) {}
+        _thumbpath = New GraphicsPath
+        _thumbbrush = New SolidBrush(Color.Black)
+        _sliderpoint = New Point(CInt(_thumbwidth / 2), _thumbheight)
+        DoubleBuffered = True
+        AddHandler MouseDown, AddressOf Thumb_MouseDown
+        AddHandler MouseMove, AddressOf Thumb_MouseMove
+        AddHandler MouseUp, AddressOf EndDot_MouseUp
+        CalcPoints()
+    End Sub
+
+    ''' <summary>
     ''' Converts between the parent's coordinates and the control's own; with Left 40 and a tip at X
     ''' 12 this reads 52.
     ''' </summary>

@@ -126,6 +126,33 @@ Public Class frmAnchor
 #End Region
 
     ''' <summary>
+    ''' Builds the ruler's parts from the stored settings; a clone goes through here too.
+    ''' </summary>
+    Private Sub frmAnchor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        _settings = New QConfig
+        Bounds = ScreensRect()
+        qbase = New RuleBase(Me)
+        qdot = New EndDot(Me)
+        qbase.AddReadout(qdot)
+        ControllerForm = New frmControl
+        ' X = -1 marks a location that has never been set.
+        _controllerloc.X = -1
+        _scaleformloc.X = -1
+        _previousloc.X = -1
+        _sfocolor = QColors.Red
+        _sfecolor = QColors.Green
+        RefreshConfigs()
+        ' A key stored for another version of the program asks for a new one.
+        If QReg.Registered = False AndAlso QReg.OldKey <> "" Then
+            If frmNewKey.ShowDialog() = Windows.Forms.DialogResult.OK Then _closeme = True
+        End If
+    End Sub
+
+    Private Sub qbase_BaseMoved(ByVal sender As Object, ByVal e As QEvents.BaseMoveEventArgs) Handles qbase.BaseMoved
+        qdot.HandleMove(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' Clones never write settings, so only the first ruler's state is saved on exit.
     ''' </summary>
     Private Sub frmAnchor_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

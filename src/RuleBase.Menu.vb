@@ -1,0 +1,72 @@
+Partial Public Class Readout
+
+    Private Function PopupMenu() As ContextMenuStrip
+        Dim menu As New ContextMenuStrip
+        Dim menuSub As New ToolStripMenuItem("Readout Style")
+
+        For Each style As ReadoutTypes In [Enum].GetValues(GetType(ReadoutTypes))
+            menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.ReadoutStyle, style, AddressOf HandleReadoutMenu, style = _type))
+        Next
+        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.ColorItems("Background Color", MenuItems.ReadoutBackColor, BackColor, AddressOf HandleReadoutMenu))
+        menu.Items.Add(QMenu.ColorItems("Text Color", MenuItems.ReadoutForeColor, FontColor, AddressOf HandleReadoutMenu))
+        menu.Items.Add(QMenu.Item("Scale...", MenuItems.ReadoutScale, Nothing, AddressOf HandleReadoutMenu))
+        menu.Items.Add(QMenu.Item("Position Dot", MenuItems.PositionDot, Nothing, AddressOf HandleReadoutMenu))
+        menu.Items.Add(New ToolStripSeparator)
+        menu.Items.Add(QMenu.Item("Options...", MenuItems.ShowOptions, OptionPages.Readout, AddressOf ParentForm.HandleOptionsMenuItem))
+        menu.Items.Add(QMenu.Item("Help", MenuItems.Help, Nothing, AddressOf ParentForm.HandleHelpMenuItem))
+        Return menu
+    End Function
+
+End Class
+
+Partial Public Class RuleBase
+
+    Private Function PopupMenu() As ContextMenuStrip
+        Dim menu As New ContextMenuStrip
+        Dim menuSub As ToolStripMenuItem
+        Dim dot As EndDot = _readouts(0).Dot
+
+        menu.Items.Add(QMenu.ColorItems("Ring Color", MenuItems.RingColorChange, _basedot.OringColor, AddressOf HandleMyMenu))
+        menu.Items.Add(QMenu.ColorItems("Center Color", MenuItems.DotColorChange, _basedot.DotColor, AddressOf HandleMyMenu))
+        menu.Items.Add(QMenu.Item("Show Readout", MenuItems.ShowHideReadout, Nothing, AddressOf HandleMyMenu, _showread))
+        menuSub = New ToolStripMenuItem("Readout Corner")
+        For Each corner As ReadoutLocs In [Enum].GetValues(GetType(ReadoutLocs))
+            menuSub.DropDownItems.Add(QMenu.Item(corner.ToString, MenuItems.ReadoutLocation, corner, AddressOf HandleMyMenu, corner = _readloc))
+        Next
+        menu.Items.Add(menuSub)
+        menuSub = New ToolStripMenuItem("Handle Position")
+        For Each iAngle As Integer In New Integer() {0, 45, 90, 180, -90}
+            menuSub.DropDownItems.Add(QMenu.Item(iAngle & Chr(176), MenuItems.SetDotSpot, New QDotset(dot, DotSetters.Angle, iAngle), AddressOf HandleMyMenu))
+        Next
+        menuSub.DropDownItems.Add(New ToolStripSeparator)
+        menuSub.DropDownItems.Add(QMenu.Item("Lock Length", MenuItems.SetDotSpot, New QDotset(dot, DotSetters.LockLength, 0), AddressOf HandleMyMenu, DotConstraint(dot) = ConstraintTypes.Length))
+        menuSub.DropDownItems.Add(QMenu.Item("Lock Angle", MenuItems.SetDotSpot, New QDotset(dot, DotSetters.LockAngle, 0), AddressOf HandleMyMenu, DotConstraint(dot) = ConstraintTypes.Angle))
+        menu.Items.Add(menuSub)
+        menuSub = New ToolStripMenuItem("Base Size")
+        For Each iSize As Integer In New Integer() {20, 30, 40, 50}
+            menuSub.DropDownItems.Add(QMenu.Item(iSize & " px", MenuItems.DotWidth, iSize, AddressOf HandleMyMenu, iSize = _basedot.DotSize))
+        Next
+        menuSub.DropDownItems.Add(QMenu.Item("Custom...", MenuItems.DotWidth, 0, AddressOf HandleMyMenu))
+        menu.Items.Add(menuSub)
+        menuSub = New ToolStripMenuItem("Base Style")
+        For Each style As BaseDotTypes In [Enum].GetValues(GetType(BaseDotTypes))
+            menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.DotType, style, AddressOf HandleMyMenu, style = DotType))
+        Next
+        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.Item("Controller", MenuItems.ShowController, Nothing, AddressOf HandleMyMenu, ParentForm.Controller.Visible))
+        menu.Items.Add(QMenu.Item("Undo", MenuItems.UnDo, Nothing, AddressOf HandleMyMenu))
+        menu.Items.Add(New ToolStripSeparator)
+        menu.Items.Add(QMenu.Item("Options...", MenuItems.ShowOptions, OptionPages.Base, AddressOf ParentForm.HandleOptionsMenuItem))
+        menu.Items.Add(QMenu.Item("Help", MenuItems.HelpIndex, Nothing, AddressOf ParentForm.HandleHelpMenuItem))
+        menu.Items.Add(QMenu.Item("About...", MenuItems.AboutForm, Nothing, AddressOf HandleMyMenu))
+        menu.Items.Add(QMenu.Item("Register...", MenuItems.RegisterQrule, Nothing, AddressOf HandleMyMenu))
+        menu.Items.Add(QMenu.Item("Purchase...", MenuItems.PurchaseQRule, Nothing, AddressOf HandleMyMenu))
+        menu.Items.Add(New ToolStripSeparator)
+        menu.Items.Add(QMenu.Item("New Ruler", MenuItems.CloneNewRule, Nothing, AddressOf HandleMyMenu))
+        menu.Items.Add(QMenu.Item("Minimize", MenuItems.Minimize, Nothing, AddressOf ParentForm.HandleMinimizeMenuItem))
+        menu.Items.Add(New ToolStripMenuItem("Exit", Nothing, AddressOf ParentForm.HandleExitMenuItem))
+        Return menu
+    End Function
+
+End Class
