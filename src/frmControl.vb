@@ -33,6 +33,10 @@ Public Class frmControl
         chkLockAngle.Checked = (_baseobj.DotConstraint(_handleobj) = ConstraintTypes.Angle)
     End Sub
 
+    Private Sub frmControl_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Visible Then RefreshMe()
+    End Sub
+
     Private Sub txtLength_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtLength.KeyDown
         If e.KeyCode = Keys.Enter And IsNumeric(txtLength.Text) Then
             _baseobj.EndDistance(_handleobj) = CInt(txtLength.Text)
