@@ -496,6 +496,8 @@ Public Class frmOptions
         ' back so it is blanked. Crosshairs adds bars as wide as the ring.
         Using mreg As New Region
             mreg.MakeInfinite()
+            ' Kept to the box: libgdiplus cannot combine a path with an infinite region.
+            mreg.Intersect(pboxBase.ClientRectangle)
             Select Case CType(cmbBaseType.SelectedItem, qListItem).ItemValue
                 Case 0
                     mreg.Exclude(QPath.MakeElipse(rectBase))

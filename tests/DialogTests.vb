@@ -30,13 +30,19 @@ End Class
 Public Class OptionsAndHelpTests
 
     <Fact>
-    Public Sub OptionsOpenAtThePartsPageAndCancelUndoesWhatWasApplied()
+    Public Sub OptionsOpenAtThePartsPageShowEveryTabAndCancelUndoesWhatWasApplied()
         Ui.Run(Sub()
                    Dim r As New Ruler
                    Dim page As String = ""
                    Dim applied As Single
+                   Choose(r.RightClick(r.Form.BasePoint), "Base Style", "Hollow")
                    WhenShown(Of frmOptions)(Sub(o)
-                                                page = Find(Of TabControl)(o, "TabControl1").SelectedTab.Name
+                                                Dim tabs As TabControl = Find(Of TabControl)(o, "TabControl1")
+                                                page = tabs.SelectedTab.Name
+                                                For Each tab As TabPage In tabs.TabPages
+                                                    tabs.SelectedTab = tab
+                                                    Pump()
+                                                Next
                                                 Find(Of TrackBar)(o, "trkRuleSizer").Value = 20
                                                 Find(Of Button)(o, "btnApply").PerformClick()
                                                 applied = r.Form.Configs.LineWidth

@@ -13,6 +13,8 @@ Public Module Ui
     Public Sub Run(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim worker As New Thread(Sub()
+                                     ' An exception in an event handler fails the test instead of opening a dialog.
+                                     AddHandler Application.ThreadException, Sub(sender, e) If _pending Is Nothing Then _pending = e.Exception
                                      Try
                                          body()
                                      Catch ex As Exception
