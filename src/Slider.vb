@@ -27,7 +27,6 @@ Public Class Slider
         _thumbpath = New GraphicsPath
         _thumbbrush = New SolidBrush(Color.Black)
         _sliderpoint = New Point(CInt(_thumbwidth / 2), _thumbheight)
-        DoubleBuffered = True
         AddHandler MouseDown, AddressOf Thumb_MouseDown
         AddHandler MouseMove, AddressOf Thumb_MouseMove
         AddHandler MouseUp, AddressOf EndDot_MouseUp

@@ -44,14 +44,18 @@ Public Class OptionsAndHelpTests
                                                     Pump()
                                                 Next
                                                 Find(Of TrackBar)(o, "trkRuleSizer").Value = 20
+                                                ' Opacity is held to 10..100 percent.
+                                                Find(Of TextBox)(o, "txtOpacity").Text = "5"
                                                 Find(Of Button)(o, "btnApply").PerformClick()
                                                 applied = r.Form.Configs.LineWidth
+                                                Assert.Equal(0.1, r.Form.Opacity, 2)
                                                 Find(Of Button)(o, "btnCancel").PerformClick()
                                             End Sub)
                    Choose(r.RightClick(New Point(350, 300)), "Options...")
                    Assert.Equal("tpRule", page)
                    Assert.Equal(20.0!, applied)
                    Assert.Equal(8.0!, r.Form.Configs.LineWidth)
+                   Assert.Equal(1.0, r.Form.Opacity)
                End Sub)
     End Sub
 

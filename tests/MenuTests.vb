@@ -56,6 +56,18 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub LockAngleKeepsTheBearingWhileTheLengthFollows()
+        Ui.Run(Sub()
+                   Dim r As New Ruler
+                   Choose(r.RightClick(r.Form.BasePoint), "Handle Position", "45" & Chr(176))
+                   Choose(r.RightClick(r.Form.BasePoint), "Handle Position", "Lock Angle")
+                   r.Drag(r.HandlePoint, New Point(500, 420))
+                   Assert.Equal("45.00" & Chr(176), r.Readout()(1))
+                   Assert.True(Distance(r.Form.BasePoint, r.HandlePoint) > 200)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ALockedHandleStaysWhenTheBaseIsDragged()
         Ui.Run(Sub()
                    Dim r As New Ruler

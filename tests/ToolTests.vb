@@ -87,6 +87,8 @@ Public Class ScaleToolTests
                    SetScale(200, 10, "mm", "btnOK")
                    r.Form.ShowScaleTool()
                    Assert.Equal("5mm", r.Readout()(0))
+                   Choose(r.RightClick(New Point(268, 281)), "Readout Style", "ScalePixels")
+                   Assert.Equal({"5mm", "100 px"}, r.Readout())
                    SetScale(50, 1, "in", "btnCancel")
                    r.Form.ShowScaleTool()
                    Assert.Equal("5mm", r.Readout()(0))
