@@ -80,7 +80,10 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub AKeyStoredForAnotherVersionShowsTheNewKeyNoticeAndContinueGoesOn()
-        Dim stored As Object = Registry.CurrentUser.CreateSubKey(StorePath).GetValue("qRegistration")
+        Dim stored As Object
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(StorePath)
+            stored = key.GetValue("qRegistration")
+        End Using
         Store("Old Version User|KeyOfAnotherVersion")
         Try
             Ui.Run(Sub()
