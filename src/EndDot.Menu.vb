@@ -20,12 +20,7 @@ Partial Public Class EndDot
         Dim menuSub As ToolStripMenuItem
 
         menu.Items.Add(QMenu.ColorItems("Handle Color", MenuItems.DotColorChange, DotColor, AddressOf HandleMyMenu))
-        menuSub = New ToolStripMenuItem("Handle Size")
-        For Each iSize As Integer In New Integer() {10, 20, 30, 40}
-            menuSub.DropDownItems.Add(QMenu.Item(iSize & " px", MenuItems.DotSizeChange, iSize, AddressOf HandleMyMenu, iSize = DotWidth))
-        Next
-        menuSub.DropDownItems.Add(QMenu.Item("Custom...", MenuItems.DotSizeChange, 0, AddressOf HandleMyMenu))
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.SizeItems("Handle Size", MenuItems.DotSizeChange, New Integer() {10, 20, 30, 40}, DotWidth, AddressOf HandleMyMenu))
         menuSub = New ToolStripMenuItem("Handle Style")
         For Each style As EndDotTypes In [Enum].GetValues(GetType(EndDotTypes))
             menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.DotStyleChange, style, AddressOf HandleMyMenu, style = DotStyle))

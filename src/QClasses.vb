@@ -358,4 +358,13 @@ Public Class QMenu
         menuColors.DropDownItems.Add(Item("Custom...", iEnum, New QColor(current, True), handler))
         Return menuColors
     End Function
+    'The given sizes in pixels, the current one checked, then Custom... which asks for another
+    Public Shared Function SizeItems(ByVal sText As String, ByVal iEnum As Integer, ByVal sizes() As Integer, ByVal current As Integer, ByVal handler As EventHandler) As ToolStripMenuItem
+        Dim menuSizes As New ToolStripMenuItem(sText)
+        For Each iSize As Integer In sizes
+            menuSizes.DropDownItems.Add(Item(iSize & " px", iEnum, iSize, handler, iSize = current))
+        Next
+        menuSizes.DropDownItems.Add(Item("Custom...", iEnum, 0, handler))
+        Return menuSizes
+    End Function
 End Class

@@ -43,12 +43,7 @@ Partial Public Class RuleBase
         menuSub.DropDownItems.Add(QMenu.Item("Lock Length", MenuItems.SetDotSpot, New QDotset(dot, DotSetters.LockLength, 0), AddressOf HandleMyMenu, DotConstraint(dot) = ConstraintTypes.Length))
         menuSub.DropDownItems.Add(QMenu.Item("Lock Angle", MenuItems.SetDotSpot, New QDotset(dot, DotSetters.LockAngle, 0), AddressOf HandleMyMenu, DotConstraint(dot) = ConstraintTypes.Angle))
         menu.Items.Add(menuSub)
-        menuSub = New ToolStripMenuItem("Base Size")
-        For Each iSize As Integer In New Integer() {20, 30, 40, 50}
-            menuSub.DropDownItems.Add(QMenu.Item(iSize & " px", MenuItems.DotWidth, iSize, AddressOf HandleMyMenu, iSize = _basedot.DotSize))
-        Next
-        menuSub.DropDownItems.Add(QMenu.Item("Custom...", MenuItems.DotWidth, 0, AddressOf HandleMyMenu))
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.SizeItems("Base Size", MenuItems.DotWidth, New Integer() {20, 30, 40, 50}, _basedot.DotSize, AddressOf HandleMyMenu))
         menuSub = New ToolStripMenuItem("Base Style")
         For Each style As BaseDotTypes In [Enum].GetValues(GetType(BaseDotTypes))
             menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.DotType, style, AddressOf HandleMyMenu, style = DotType))
