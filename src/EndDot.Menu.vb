@@ -17,15 +17,10 @@ Partial Public Class EndDot
 
     Private Function PopupMenu() As ContextMenuStrip
         Dim menu As New ContextMenuStrip
-        Dim menuSub As ToolStripMenuItem
 
         menu.Items.Add(QMenu.ColorItems("Handle Color", MenuItems.DotColorChange, DotColor, AddressOf HandleMyMenu))
         menu.Items.Add(QMenu.SizeItems("Handle Size", MenuItems.DotSizeChange, New Integer() {10, 20, 30, 40}, DotWidth, AddressOf HandleMyMenu))
-        menuSub = New ToolStripMenuItem("Handle Style")
-        For Each style As EndDotTypes In [Enum].GetValues(GetType(EndDotTypes))
-            menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.DotStyleChange, style, AddressOf HandleMyMenu, style = DotStyle))
-        Next
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.EnumItems("Handle Style", MenuItems.DotStyleChange, GetType(EndDotTypes), DotStyle, AddressOf HandleMyMenu))
         menu.Items.Add(QMenu.Item("Lock Handle", MenuItems.LockDot, Not Locked, AddressOf HandleMyMenu, Locked))
         menu.Items.Add(QMenu.Item("Show Guides", MenuItems.ShowGuides, Nothing, AddressOf HandleMyMenu, CrossCursor))
         menu.Items.Add(New ToolStripSeparator)

@@ -367,4 +367,12 @@ Public Class QMenu
         menuSizes.DropDownItems.Add(Item("Custom...", iEnum, 0, handler))
         Return menuSizes
     End Function
+    'One item for each value of the enum, the current one checked
+    Public Shared Function EnumItems(ByVal sText As String, ByVal iEnum As Integer, ByVal enumType As Type, ByVal current As Object, ByVal handler As EventHandler) As ToolStripMenuItem
+        Dim menuEnum As New ToolStripMenuItem(sText)
+        For Each value As Object In [Enum].GetValues(enumType)
+            menuEnum.DropDownItems.Add(Item(value.ToString, iEnum, value, handler, value.Equals(current)))
+        Next
+        Return menuEnum
+    End Function
 End Class

@@ -2,12 +2,8 @@ Partial Public Class Readout
 
     Private Function PopupMenu() As ContextMenuStrip
         Dim menu As New ContextMenuStrip
-        Dim menuSub As New ToolStripMenuItem("Readout Style")
 
-        For Each style As ReadoutTypes In [Enum].GetValues(GetType(ReadoutTypes))
-            menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.ReadoutStyle, style, AddressOf HandleReadoutMenu, style = _type))
-        Next
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.EnumItems("Readout Style", MenuItems.ReadoutStyle, GetType(ReadoutTypes), _type, AddressOf HandleReadoutMenu))
         menu.Items.Add(QMenu.ColorItems("Background Color", MenuItems.ReadoutBackColor, BackColor, AddressOf HandleReadoutMenu))
         menu.Items.Add(QMenu.ColorItems("Text Color", MenuItems.ReadoutForeColor, FontColor, AddressOf HandleReadoutMenu))
         menu.Items.Add(QMenu.Item("Scale...", MenuItems.ReadoutScale, Nothing, AddressOf HandleReadoutMenu))
@@ -30,11 +26,7 @@ Partial Public Class RuleBase
         menu.Items.Add(QMenu.ColorItems("Ring Color", MenuItems.RingColorChange, _basedot.OringColor, AddressOf HandleMyMenu))
         menu.Items.Add(QMenu.ColorItems("Center Color", MenuItems.DotColorChange, _basedot.DotColor, AddressOf HandleMyMenu))
         menu.Items.Add(QMenu.Item("Show Readout", MenuItems.ShowHideReadout, Nothing, AddressOf HandleMyMenu, _showread))
-        menuSub = New ToolStripMenuItem("Readout Corner")
-        For Each corner As ReadoutLocs In [Enum].GetValues(GetType(ReadoutLocs))
-            menuSub.DropDownItems.Add(QMenu.Item(corner.ToString, MenuItems.ReadoutLocation, corner, AddressOf HandleMyMenu, corner = _readloc))
-        Next
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.EnumItems("Readout Corner", MenuItems.ReadoutLocation, GetType(ReadoutLocs), _readloc, AddressOf HandleMyMenu))
         menuSub = New ToolStripMenuItem("Handle Position")
         For Each iAngle As Integer In New Integer() {0, 45, 90, 180, -90}
             menuSub.DropDownItems.Add(QMenu.Item(iAngle & Chr(176), MenuItems.SetDotSpot, New QDotset(dot, DotSetters.Angle, iAngle), AddressOf HandleMyMenu))
@@ -44,11 +36,7 @@ Partial Public Class RuleBase
         menuSub.DropDownItems.Add(QMenu.Item("Lock Angle", MenuItems.SetDotSpot, New QDotset(dot, DotSetters.LockAngle, 0), AddressOf HandleMyMenu, DotConstraint(dot) = ConstraintTypes.Angle))
         menu.Items.Add(menuSub)
         menu.Items.Add(QMenu.SizeItems("Base Size", MenuItems.DotWidth, New Integer() {20, 30, 40, 50}, _basedot.DotSize, AddressOf HandleMyMenu))
-        menuSub = New ToolStripMenuItem("Base Style")
-        For Each style As BaseDotTypes In [Enum].GetValues(GetType(BaseDotTypes))
-            menuSub.DropDownItems.Add(QMenu.Item(style.ToString, MenuItems.DotType, style, AddressOf HandleMyMenu, style = DotType))
-        Next
-        menu.Items.Add(menuSub)
+        menu.Items.Add(QMenu.EnumItems("Base Style", MenuItems.DotType, GetType(BaseDotTypes), DotType, AddressOf HandleMyMenu))
         menu.Items.Add(QMenu.Item("Controller", MenuItems.ShowController, Nothing, AddressOf HandleMyMenu, ParentForm.Controller.Visible))
         menu.Items.Add(QMenu.Item("Undo", MenuItems.UnDo, Nothing, AddressOf HandleMyMenu))
         menu.Items.Add(New ToolStripSeparator)
