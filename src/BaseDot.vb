@@ -100,7 +100,9 @@ Public Class BaseDot
 #End Region
 #Region "Paint"
     Private Sub PaintMe()
-        OnPaint(New PaintEventArgs(ParentForm.CreateGraphics, ParentForm.Bounds))
+        Using g As Graphics = ParentForm.CreateGraphics
+            OnPaint(New PaintEventArgs(g, ParentForm.Bounds))
+        End Using
     End Sub
 
     Public Sub OnPaint(ByVal e As PaintEventArgs)

@@ -411,7 +411,7 @@ Partial Public Class EndDot
                     DotWidth = CInt(menuTag.ItemValue)
                 Else
                     Using dialog2 As qDialog = New qDialog("Enter new handle size (in pixels)", CStr(DotWidth), "New Dot Width")
-                        dialog2.Location = _rightclickloc
+                        dialog2.Location = ParentForm.PointToScreen(_rightclickloc)
                         Dim result As DialogResult = dialog2.ShowDialog()
                         If result = Windows.Forms.DialogResult.OK Then
                             DotWidth = CInt(dialog2.InputValue)

@@ -79,6 +79,7 @@ Public Class QConfig
         _settings = CType(binary.Deserialize(file), QSettings)
       Catch ex As Exception
         MsgBox(ex.Message)
+        file.Close()
         Return False
       End Try
       file.Close()

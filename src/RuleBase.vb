@@ -40,9 +40,11 @@ Partial Public Class Readout
             Return _region
         End Get
         Set(ByVal value As Region)
+            If _region IsNot Nothing Then _region.Dispose()
             _region = value
             ' _inreg is built from _inrect, so Rectangle (and OutlineWidth before it) must be set
             ' before PaintRegion, as LayoutReadouts does; otherwise the inner area is stale.
+            If _inreg IsNot Nothing Then _inreg.Dispose()
             _inreg = New Region(QPath.MakeElipse(_inrect))
             _inreg.Intersect(_region)
         End Set
@@ -179,6 +181,7 @@ Partial Public Class Readout
     Public Sub New(ByVal dDot As EndDot, ByVal owner As frmAnchor)
         _parent = owner
         _enddot = dDot
+        SetConfigs()
     End Sub
 
     Public Sub SetDotLocation(ByVal pPoint As Point)
@@ -204,7 +207,9 @@ Partial Public Class Readout
     Private Sub PaintMe()
         ' Draws at once on a new Graphics from the form instead of waiting for the next Paint
         ' event.
-        OnPaint(New PaintEventArgs(ParentForm.CreateGraphics, ParentForm.Bounds))
+        Using g As Graphics = ParentForm.CreateGraphics
+            OnPaint(New PaintEventArgs(g, ParentForm.Bounds))
+        End Using
     End Sub
 
     Public Sub Readout_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -816,7 +821,7 @@ Partial Public Class RuleBase
                     Update(CenterPoint)
                 Else
                     Using newbase As qDialog = New qDialog("Enter new Base size (in pixels)", CStr(_basedot.DotSize), "New Base Width")
-                        newbase.Location = _rightclickloc
+                        newbase.Location = ParentForm.PointToScreen(_rightclickloc)
                         If newbase.ShowDialog() = Windows.Forms.DialogResult.OK Then
                             _basedot.DotSize = newbase.InputValue
                             Update(CenterPoint)

@@ -209,9 +209,10 @@ Partial Public Class RuleLine
         ' The region is rebuilt from scratch each time. The dot areas are cut out so that painting
         ' and the hit tests in MouseDown leave both dots uncovered.
         _path.MakeEmpty()
-        Dim gpath As New GraphicsPath
-        gpath.AddPolygon(_points)
-        _path.Union(gpath)
+        Using gpath As New GraphicsPath
+            gpath.AddPolygon(_points)
+            _path.Union(gpath)
+        End Using
         _path.Exclude(ParentForm.BaseDotPath)
         _path.Exclude(_mydot.ExtentPath)
     End Sub
@@ -308,7 +309,7 @@ Partial Public Class RuleLine
                                     LineWidth, "New Line Width")
                         ' The dialog opens where the line was right-clicked, as stored in
                         ' MouseDown.
-                        d.Location = _rightclickloc
+                        d.Location = ParentForm.PointToScreen(_rightclickloc)
                         If d.ShowDialog = Windows.Forms.DialogResult.OK Then
                             ' CInt rounds the entered width to whole pixels.
                             LineWidth = CInt(d.InputValue)

@@ -212,8 +212,12 @@ Public Class frmAnchor
     Public Overrides Sub Refresh()
         ' Rebuild the region before painting, because minimizing or moving the handles changes
         ' which shapes are visible.
+        Dim oldRegion As Region = Me.Region
         Me.Region = MakeRegion()
-        PaintMyControls(New System.Windows.Forms.PaintEventArgs(Me.CreateGraphics, Me.Bounds))
+        If oldRegion IsNot Nothing Then oldRegion.Dispose()
+        Using g As Graphics = Me.CreateGraphics
+            PaintMyControls(New System.Windows.Forms.PaintEventArgs(g, Me.Bounds))
+        End Using
         ControllerForm.RefreshMe()
     End Sub
 
@@ -340,6 +344,7 @@ Public Class frmAnchor
         _scaleformloc = frm.Bounds
         _sfocolor = frm.OriginColor
         _sfecolor = frm.ScaleEndColor
+        frm.Dispose()
     End Sub
 
     Public Sub ShowController()

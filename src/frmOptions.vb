@@ -155,7 +155,7 @@ Public Class frmOptions
         ParentForm.Configs.CrossOnMoveEnd = cboCrossEnd.Checked
         ParentForm.Configs.FadeOnMove = cboFade.Checked
         If txtSigdigits.Text.Trim.Length > 0 Then
-            ParentForm.Configs.ReadoutPrecision = CInt(txtSigdigits.Text)
+            ParentForm.Configs.ReadoutPrecision = Math.Min(CInt(txtSigdigits.Text), 15)
         Else
             txtSigdigits.Text = CStr(ParentForm.Configs.ReadoutPrecision)
         End If
@@ -241,7 +241,7 @@ Public Class frmOptions
     End Class
     Private Sub LoadAllConfigs()
         cboMinToTask.Checked = ParentForm.Configs.MinToTaskbar
-        If cboMinToTask.Checked Then pnlMinLoc.Enabled = False
+        pnlMinLoc.Enabled = Not cboMinToTask.Checked
         cboSave.Checked = ParentForm.Configs.SaveOnExit
         'load the combobox on Location panel
         cmbMinLoc.Items.Clear()
@@ -410,8 +410,10 @@ Public Class frmOptions
                 e.Graphics.DrawEllipse(tmppen, rEllipse)
             End Using
             ' A fixed sample value shows the precision, so 2 digits displays 123.68. Math.Round
-            ' accepts 0 to 15 digits.
-            Dim s As String = Math.Round(123.6789, CInt(txtSigdigits.Text)).ToString
+            ' accepts 0 to 15 digits; an empty box shows the applied precision, as Apply keeps it.
+            Dim iDigits As Integer = ParentForm.Configs.ReadoutPrecision
+            If txtSigdigits.Text.Trim.Length > 0 Then iDigits = Math.Min(CInt(txtSigdigits.Text), 15)
+            Dim s As String = Math.Round(123.6789, iDigits).ToString
             If cboShowUnits.Checked Then
                 If txtUnits.Text.Trim.Length = 0 Then
                     ' A placeholder is shown when no units are set. Real units are appended with

@@ -44,10 +44,20 @@ Public Class OptionsAndHelpTests
                                                     Pump()
                                                 Next
                                                 Find(Of TrackBar)(o, "trkRuleSizer").Value = 20
+                                                ' The readout preview paints an empty or too large precision, and Apply keeps
+                                                ' at most the 15 digits that rounding takes.
+                                                Dim preview As PictureBox = Find(Of PictureBox)(o, "pboxReadout")
+                                                For Each entry As String In {"", "20"}
+                                                    Find(Of TextBox)(o, "txtSigdigits").Text = entry
+                                                    Using g As Graphics = preview.CreateGraphics
+                                                        Raise(preview, "OnPaint", New PaintEventArgs(g, preview.ClientRectangle))
+                                                    End Using
+                                                Next
                                                 ' Opacity is held to 10..100 percent.
                                                 Find(Of TextBox)(o, "txtOpacity").Text = "5"
                                                 Find(Of Button)(o, "btnApply").PerformClick()
                                                 applied = r.Form.Configs.LineWidth
+                                                Assert.Equal(15, r.Form.Configs.ReadoutPrecision)
                                                 Assert.Equal(0.1, r.Form.Opacity, 2)
                                                 Find(Of Button)(o, "btnCancel").PerformClick()
                                             End Sub)

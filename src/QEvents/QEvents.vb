@@ -9,7 +9,7 @@ Namespace QEvents
     ''' The base constructor takes e's Graphics and clip rectangle, so this draws on the same
     ''' surface; only Message is added.
     ''' </summary>
-    Public Sub New(ByVal e As PaintEventArgs, Optional ByVal sMessage As String = "")
+    Public Sub New(ByVal e As System.Windows.Forms.PaintEventArgs, Optional ByVal sMessage As String = "")
       MyBase.New(e.Graphics, e.ClipRectangle)
       _message = sMessage
     End Sub
