@@ -29,7 +29,7 @@ Public Class Slider
         _sliderpoint = New Point(CInt(_thumbwidth / 2), _thumbheight)
         AddHandler MouseDown, AddressOf Thumb_MouseDown
         AddHandler MouseMove, AddressOf Thumb_MouseMove
-        AddHandler MouseUp, AddressOf EndDot_MouseUp
+        AddHandler MouseUp, AddressOf Thumb_MouseUp
         CalcPoints()
     End Sub
 
@@ -133,7 +133,7 @@ Public Class Slider
         End If
     End Sub
 
-    Private Sub EndDot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Thumb_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If (Not _moving) Then Exit Sub
         _moving = False
     End Sub

@@ -394,7 +394,7 @@ Public Class frmOptions
 
 #End Region
 #Region "individual options for Readout tab"
-    Private Sub pboxWidth_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pboxReadout.Paint
+    Private Sub pboxReadout_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pboxReadout.Paint
         Using sb As New SolidBrush(pbReadBackColor.BackColor)
             e.Graphics.FillEllipse(sb, 0, 0, CInt(txtReadWidth.Text), CInt(txtReadHeight.Text))
             Dim fstyle As FontStyle
