@@ -410,11 +410,11 @@ Partial Public Class EndDot
                 If menuTag.ItemValue > 0 Then
                     DotWidth = CInt(menuTag.ItemValue)
                 Else
-                    Using dialog2 As qDialog = New qDialog("Enter new handle size (in pixels)", CStr(DotWidth), "New Dot Width")
-                        dialog2.Location = ParentForm.PointToScreen(_rightclickloc)
-                        Dim result As DialogResult = dialog2.ShowDialog()
+                    Using dialog As qDialog = New qDialog("Enter new handle size (in pixels)", CStr(DotWidth), "New Dot Width")
+                        dialog.Location = ParentForm.PointToScreen(_rightclickloc)
+                        Dim result As DialogResult = dialog.ShowDialog()
                         If result = Windows.Forms.DialogResult.OK Then
-                            DotWidth = CInt(dialog2.InputValue)
+                            DotWidth = CInt(dialog.InputValue)
                         End If
                     End Using
                 End If

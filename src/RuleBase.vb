@@ -235,8 +235,7 @@ Partial Public Class Readout
                 dtemp = CalcLength()
                 strTemp = dtemp.ToString
             Case ReadoutTypes.XandY
-                Dim dPointX As Point = DotLocation
-                dtemp = dPointX.X - ParentForm.BasePoint.X
+                dtemp = DotLocation.X - ParentForm.BasePoint.X
                 ' X and Y are offsets from the base point, scaled and rounded only when a scale
                 ' rate is in use; otherwise they stay whole pixels.
                 If ParentForm.ScaleRate <> 1 Then
@@ -267,8 +266,7 @@ Partial Public Class Readout
                     strTemp = ParentForm.MakeAngle(DotLocation).ToPlusMinus.ToString("0.00") & "" & Chr(176)
                 End If
             Case ReadoutTypes.XandY
-                Dim dPointY As Point = DotLocation
-                dtemp = dPointY.Y - ParentForm.BasePoint.Y
+                dtemp = DotLocation.Y - ParentForm.BasePoint.Y
                 If ParentForm.ScaleRate <> 1 Then
                     dtemp *= ParentForm.ScaleRate
                     dtemp = Math.Round(dtemp, _digits)
@@ -318,23 +316,23 @@ Partial Public Class Readout
         ' The raw pixel length is kept so turning the dot does not change its distance; the scaled
         ' value would be in units.
         Dim dLen As Double = CalcLength(True)
-        Dim pt3 As Point
+        Dim newloc As Point
         ' Degrees to radians, e.g. 90 gives PI/2; no PI/2 shift is applied here, so 0 puts the dot
         ' right of the base and 90 below it, as screen Y grows downward.
         Dim dAngle As Double = fAngle * 2 * Math.PI / 360
-        pt3.X = ParentForm.BasePoint.X + CInt(Math.Round((CDbl(Math.Cos(dAngle)) * dLen), 0))
-        pt3.Y = ParentForm.BasePoint.Y + CInt(Math.Round((CDbl(Math.Sin(dAngle)) * dLen), 0))
-        _enddot.Location = pt3
+        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((CDbl(Math.Cos(dAngle)) * dLen), 0))
+        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((CDbl(Math.Sin(dAngle)) * dLen), 0))
+        _enddot.Location = newloc
     End Sub
     Private Sub SetDotDistance(ByVal iDistance As Integer)
         ' The angle from MakeAngle is taken off by PI/2 before Cos and Sin, the same shift
         ' ConstrainDot uses, so both rebuild points alike.
         Dim dAngle As Double = ParentForm.MakeAngle(DotLocation).Angle - (Math.PI / 2)
         Dim iHypo As Integer = iDistance
-        Dim pt3 As Point
-        pt3.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * iHypo), 0))
-        pt3.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * iHypo), 0))
-        _enddot.Location = pt3
+        Dim newloc As Point
+        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * iHypo), 0))
+        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * iHypo), 0))
+        _enddot.Location = newloc
 
     End Sub
 
@@ -372,8 +370,6 @@ Partial Public Class Readout
 
         Dim dAngle As Double
         Dim iHypo As Integer
-        Dim dLen As Double
-        Dim iDist As Integer
 
         If _constraint = ConstraintTypes.Angle Then
             iHypo = CalcLength(pt, True)
@@ -385,10 +381,9 @@ Partial Public Class Readout
         ElseIf _constraint = ConstraintTypes.Length Then
             ' The direction follows the pointer while the distance stays at _startlen, so the dot
             ' moves on a circle round the base.
-            dLen = ParentForm.MakeAngle(pt).Angle - (Math.PI / 2)
-            iDist = _startlen
-            pt.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dLen) * iDist), 0))
-            pt.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dLen) * iDist), 0))
+            dAngle = ParentForm.MakeAngle(pt).Angle - (Math.PI / 2)
+            pt.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * _startlen), 0))
+            pt.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * _startlen), 0))
         End If
 
         Return pt

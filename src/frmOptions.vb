@@ -615,7 +615,7 @@ Public Class frmOptions
         Dim adjusty As Double = ptBottomRight.Y - ptTopLeft.Y
         Dim width As Double
         Dim xoffset, yoffset As Double
-        Dim width_in_radians As Double
+        Dim rad As Double
         width = CDbl(txtRuleSize.Text) / 2
         If adjustx = 0 Then
             xoffset = width
@@ -628,9 +628,9 @@ Public Class frmOptions
                 ' The offsets are perpendicular to the segment so the polygon is the line's full
                 ' width. Width 10 gives half 5, an angle of atan(30/204) ≈ 0.146, xoffset ≈ 0.73
                 ' and yoffset ≈ 4.95.
-                width_in_radians = Math.Atan(adjusty / adjustx) 'this is a radian value
-                xoffset = Math.Sin(width_in_radians) * width    'convert radians to width along the respective axis
-                yoffset = Math.Cos(width_in_radians) * width    'convert radians to width along the respective axis
+                rad = Math.Atan(adjusty / adjustx) 'this is a radian value
+                xoffset = Math.Sin(rad) * width    'convert radians to width along the respective axis
+                yoffset = Math.Cos(rad) * width    'convert radians to width along the respective axis
             Catch ex As Exception
                 xoffset = 60
                 yoffset = 80

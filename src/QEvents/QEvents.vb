@@ -31,12 +31,12 @@ Namespace QEvents
     ''' <summary>
     ''' MoveType is fixed here, while NewPoint and Target stay writable after construction.
     ''' </summary>
-    Public Sub New(ByVal d As EndDot, ByVal p As Point, Optional ByVal bMoveTo As MoveTypes = MoveTypes.MoveTo)
+    Public Sub New(ByVal d As EndDot, ByVal p As Point, Optional ByVal moveType As MoveTypes = MoveTypes.MoveTo)
       MyBase.New()
 
       _point = p
       _targetdot = d
-      _moveto = bMoveTo
+      _moveto = moveType
     End Sub
 
     Private _point As Point
@@ -78,11 +78,11 @@ Namespace QEvents
     ''' Like MoveDotEventArgs but with no target dot. MoveType defaults to MoveTo and cannot change
     ''' later.
     ''' </summary>
-    Public Sub New(ByVal p As Point, Optional ByVal bMoveTo As MoveTypes = MoveTypes.MoveTo)
+    Public Sub New(ByVal p As Point, Optional ByVal moveType As MoveTypes = MoveTypes.MoveTo)
       MyBase.New()
 
       _point = p
-      _moveto = bMoveTo
+      _moveto = moveType
     End Sub
 
     Private _point As Point
