@@ -412,8 +412,7 @@ Partial Public Class EndDot
                 Else
                     Using dialog As qDialog = New qDialog("Enter new handle size (in pixels)", CStr(DotWidth), "New Dot Width")
                         dialog.Location = ParentForm.PointToScreen(_rightclickloc)
-                        Dim result As DialogResult = dialog.ShowDialog()
-                        If result = Windows.Forms.DialogResult.OK Then
+                        If dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                             DotWidth = CInt(dialog.InputValue)
                         End If
                     End Using

@@ -336,9 +336,7 @@ Public Class QTag
         _menuval = oValue
     End Sub
     Public Shared Function FromMenuItem(ByVal sender As System.Windows.Forms.ToolStripMenuItem) As QTag
-        Dim tag As QTag
-        tag = sender.Tag
-        Return tag
+        Return DirectCast(sender.Tag, QTag)
     End Function
 End Class
 Public Class QMenu

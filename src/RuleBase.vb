@@ -261,9 +261,9 @@ Partial Public Class Readout
                 If _compassangle Then
                     ' Chr(176) is the degree sign; CompassAngle chooses between ToDegrees and
                     ' ToPlusMinus for the angle text.
-                    strTemp = ParentForm.MakeAngle(DotLocation).ToDegrees.ToString("0.00") & "" & Chr(176)
+                    strTemp = ParentForm.MakeAngle(DotLocation).ToDegrees.ToString("0.00") & Chr(176)
                 Else
-                    strTemp = ParentForm.MakeAngle(DotLocation).ToPlusMinus.ToString("0.00") & "" & Chr(176)
+                    strTemp = ParentForm.MakeAngle(DotLocation).ToPlusMinus.ToString("0.00") & Chr(176)
                 End If
             Case ReadoutTypes.XandY
                 dtemp = DotLocation.Y - ParentForm.BasePoint.Y
@@ -293,9 +293,7 @@ Partial Public Class Readout
 
     Private Function CalcLength(ByVal pt As Point, ByVal bRaw As Boolean) As Double
         Dim dResult As Double = 0
-        Dim dX, dY As Double
 
-        dX = 0 : dY = 0
         ' Straight-line pixel distance, e.g. base (100,100) to dot (130,140) gives 50.
         dResult = Math.Sqrt((pt.X - ParentForm.BasePoint.X) ^ 2 + (pt.Y - ParentForm.BasePoint.Y) ^ 2)
         If bRaw Then Return dResult
@@ -320,18 +318,17 @@ Partial Public Class Readout
         ' Degrees to radians, e.g. 90 gives PI/2; no PI/2 shift is applied here, so 0 puts the dot
         ' right of the base and 90 below it, as screen Y grows downward.
         Dim dAngle As Double = fAngle * 2 * Math.PI / 360
-        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((CDbl(Math.Cos(dAngle)) * dLen), 0))
-        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((CDbl(Math.Sin(dAngle)) * dLen), 0))
+        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * dLen), 0))
+        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * dLen), 0))
         _enddot.Location = newloc
     End Sub
     Private Sub SetDotDistance(ByVal iDistance As Integer)
         ' The angle from MakeAngle is taken off by PI/2 before Cos and Sin, the same shift
         ' ConstrainDot uses, so both rebuild points alike.
         Dim dAngle As Double = ParentForm.MakeAngle(DotLocation).Angle - (Math.PI / 2)
-        Dim iHypo As Integer = iDistance
         Dim newloc As Point
-        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * iHypo), 0))
-        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * iHypo), 0))
+        newloc.X = ParentForm.BasePoint.X + CInt(Math.Round((Math.Cos(dAngle) * iDistance), 0))
+        newloc.Y = ParentForm.BasePoint.Y + CInt(Math.Round((Math.Sin(dAngle) * iDistance), 0))
         _enddot.Location = newloc
 
     End Sub

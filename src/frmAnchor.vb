@@ -180,7 +180,7 @@ Public Class frmAnchor
         If e.KeyCode = Keys.Z And e.Modifiers = Keys.Control Then
             DoUndo()
         ElseIf e.KeyCode = Keys.F1 Then
-            Help.ShowHelp(CType(Me, Control), Application.StartupPath & "\qRuleHelp.chm")
+            Help.ShowHelp(Me, Application.StartupPath & "\qRuleHelp.chm")
         ElseIf e.KeyCode = Keys.N And e.Modifiers = Keys.Control Then
             Dim f As New frmAnchor
             ' Mark the copy as a clone before showing it, so closing it does not overwrite saved
@@ -267,8 +267,7 @@ Public Class frmAnchor
     End Sub
 
     Public Sub HandleHelpMenuItem(ByVal sender As Object, ByVal e As EventArgs)
-        Dim T As QTag = QTag.FromMenuItem(CType(sender, ToolStripMenuItem))
-        Help.ShowHelp(CType(Me, Control), Application.StartupPath & "\qRuleHelp.chm")
+        Help.ShowHelp(Me, Application.StartupPath & "\qRuleHelp.chm")
     End Sub
 
     Public Sub HandleMinimizeMenuItem(ByVal sender As Object, ByVal e As EventArgs)
@@ -284,7 +283,7 @@ Public Class frmAnchor
             frmOptions.Left = (Screen.PrimaryScreen.WorkingArea.Width / 2) - (frmOptions.Width / 2)
             frmOptions.Top = (Screen.PrimaryScreen.WorkingArea.Height / 2) - (frmOptions.Height / 2)
         End If
-        frmOptions.ShowDialog(CType(Me, System.Windows.Forms.IWin32Window))
+        frmOptions.ShowDialog(Me)
     End Sub
 
     Private Sub MinMaxMe()
@@ -358,7 +357,7 @@ Public Class frmAnchor
             ControllerForm.Location = ControllerLocation
             ControllerForm.BaseObj = qbase
             ControllerForm.HandleObj = qdot
-            ControllerForm.Show(CType(Me, System.Windows.Forms.IWin32Window))
+            ControllerForm.Show(Me)
         End If
     End Sub
 
@@ -401,7 +400,6 @@ Public Class frmAnchor
     ''' The angle is always measured from the base center to the given point.
     ''' </summary>
     Public Function MakeAngle(ByVal pLoc As Point) As QAngle
-        Dim a As New QAngle(Me.BasePoint, pLoc)
-        Return a
+        Return New QAngle(Me.BasePoint, pLoc)
     End Function
 End Class
