@@ -75,7 +75,7 @@ Public Class frmOptions
     End Sub
     Private Sub frmOptions_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is on, so Enter anywhere in the dialog applies. Focus then moves to Apply.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             btnApply.PerformClick()
             btnApply.Focus()
         End If
@@ -141,13 +141,13 @@ Public Class frmOptions
         If cboMinToTask.Checked = False Then
             ' The ItemValue mapping here must stay in step with the item order in LoadAllConfigs.
             Select Case CType(cmbMinLoc.SelectedItem, qListItem).ItemValue
-                Case 0
+                Case MinimizeLocs.TopLeft
                     ParentForm.Configs.MinimizePoint = MinPoint(MinimizeLocs.TopLeft)
-                Case 1
+                Case MinimizeLocs.TopRight
                     ParentForm.Configs.MinimizePoint = MinPoint(MinimizeLocs.TopRight)
-                Case 2
+                Case MinimizeLocs.BottomRight
                     ParentForm.Configs.MinimizePoint = MinPoint(MinimizeLocs.BottomRight)
-                Case 3
+                Case MinimizeLocs.BottomLeft
                     ParentForm.Configs.MinimizePoint = MinPoint(MinimizeLocs.BottomLeft)
             End Select
         End If
@@ -245,13 +245,13 @@ Public Class frmOptions
         cboSave.Checked = ParentForm.Configs.SaveOnExit
         'load the combobox on Location panel
         cmbMinLoc.Items.Clear()
-        cmbMinLoc.Items.Add(New qListItem("Top left corner of work area", CInt(0)))
-        cmbMinLoc.Items.Add(New qListItem("Top right corner of work area", CInt(1)))
+        cmbMinLoc.Items.Add(New qListItem("Top left corner of work area", MinimizeLocs.TopLeft))
+        cmbMinLoc.Items.Add(New qListItem("Top right corner of work area", MinimizeLocs.TopRight))
         ' Items are listed by screen position, so for the bottom corners the index and the stored
         ' value differ. Bottom left sits at index 2 with value 3, and bottom right at index 3 with
         ' value 2. The selection below is set by index, while RefreshAllConfigs reads ItemValue.
-        cmbMinLoc.Items.Add(New qListItem("Bottom left corner of work area", CInt(3)))
-        cmbMinLoc.Items.Add(New qListItem("Bottom right corner of work area", CInt(2)))
+        cmbMinLoc.Items.Add(New qListItem("Bottom left corner of work area", MinimizeLocs.BottomLeft))
+        cmbMinLoc.Items.Add(New qListItem("Bottom right corner of work area", MinimizeLocs.BottomRight))
         '1. test if any of the four minimize points match the current default
         If ParentForm.Configs.MinimizePoint.Equals(MinPoint(MinimizeLocs.TopLeft)) Then
             cmbMinLoc.SelectedIndex = 0
@@ -299,9 +299,9 @@ Public Class frmOptions
         cmbReadFont.SelectedItem = ParentForm.Configs.ReadoutFontSize
 
         cmbReadType.Items.Clear()
-        cmbReadType.Items.Add(New qListItem("Length/Angle", 0))
-        cmbReadType.Items.Add(New qListItem("X/Y Offsets", 1))
-        cmbReadType.Items.Add(New qListItem("Scaled/Pixels", 2))
+        cmbReadType.Items.Add(New qListItem("Length/Angle", ReadoutTypes.LengthAngle))
+        cmbReadType.Items.Add(New qListItem("X/Y Offsets", ReadoutTypes.XandY))
+        cmbReadType.Items.Add(New qListItem("Scaled/Pixels", ReadoutTypes.ScalePixels))
         ' SetSelection leaves the combo unselected if no item carries the stored value.
         SetSelection(cmbReadType, ParentForm.Configs.ReadoutType)
 
@@ -328,9 +328,9 @@ Public Class frmOptions
         txtCenterSize.Text = CStr(ParentForm.Configs.BasePointSize)
         trkCenterSize.Value = CInt(txtCenterSize.Text)
         cmbBaseType.Items.Clear()
-        cmbBaseType.Items.Add(New qListItem("Standard", CInt(0)))
-        cmbBaseType.Items.Add(New qListItem("Crosshairs", CInt(1)))
-        cmbBaseType.Items.Add(New qListItem("Hollow", CInt(2)))
+        cmbBaseType.Items.Add(New qListItem("Standard", BaseDotTypes.Standard))
+        cmbBaseType.Items.Add(New qListItem("Crosshairs", BaseDotTypes.Crosshairs))
+        cmbBaseType.Items.Add(New qListItem("Hollow", BaseDotTypes.Hollow))
         SetSelection(cmbBaseType, ParentForm.Configs.BaseDotType)
 
         pbHandleColor.BackColor = ParentForm.Configs.EndDotColor
@@ -339,10 +339,10 @@ Public Class frmOptions
         txtHandleSize.Text = ParentForm.Configs.DotSize.ToString
         trkHandleSizer.Value = CInt(txtHandleSize.Text)
         cmbHandleType.Items.Clear()
-        cmbHandleType.Items.Add(New qListItem("Standard", CInt(0)))
-        cmbHandleType.Items.Add(New qListItem("Crosshairs", CInt(1)))
-        cmbHandleType.Items.Add(New qListItem("Hollow", CInt(2)))
-        cmbHandleType.Items.Add(New qListItem("Square", CInt(3)))
+        cmbHandleType.Items.Add(New qListItem("Standard", EndDotTypes.SimpleDot))
+        cmbHandleType.Items.Add(New qListItem("Crosshairs", EndDotTypes.Crosshairs))
+        cmbHandleType.Items.Add(New qListItem("Hollow", EndDotTypes.HollowDot))
+        cmbHandleType.Items.Add(New qListItem("Square", EndDotTypes.HalfSquare))
         SetSelection(cmbHandleType, ParentForm.Configs.DotStyle)
 
         pbRuleColor.BackColor = ParentForm.Configs.LineColor
@@ -386,7 +386,7 @@ Public Class frmOptions
     Private Sub txtSigdigits_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSigdigits.KeyPress
         ' Only typed digits and backspace get through. The same filter is used for the hash and
         ' opacity boxes.
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
@@ -501,12 +501,12 @@ Public Class frmOptions
             ' Kept to the box: libgdiplus cannot combine a path with an infinite region.
             mreg.Intersect(pboxBase.ClientRectangle)
             Select Case CType(cmbBaseType.SelectedItem, qListItem).ItemValue
-                Case 0
+                Case BaseDotTypes.Standard
                     mreg.Exclude(QPath.MakeElipse(rectBase))
-                Case 2
+                Case BaseDotTypes.Hollow
                     mreg.Exclude(QPath.MakeElipse(rectBase))
                     mreg.Union(QPath.MakeElipse(rectCenter))
-                Case 1
+                Case BaseDotTypes.Crosshairs
                     mreg.Exclude(QPath.MakeElipse(rectBase))
                     mreg.Union(QPath.MakeCrosshairs(rectBase, CInt((iSizeBase - iSizeCenter) / 2)))
             End Select
@@ -560,9 +560,9 @@ Public Class frmOptions
             ' The region starts empty, and only the shape added here is filled.
             mreg.MakeEmpty()
             Select Case CType(cmbHandleType.SelectedItem, qListItem).ItemValue
-                Case 0
+                Case EndDotTypes.SimpleDot
                     mreg.Union(QPath.MakeElipse(Rect))
-                Case 2
+                Case EndDotTypes.HollowDot
                     mreg.Union(QPath.MakeElipse(Rect))
                     Dim iSmall, iMinimum As Integer
                     Dim rectSmall As Rectangle = Rect
@@ -583,11 +583,11 @@ Public Class frmOptions
                         rectSmall.Y = CInt(ptu.Y - (rectSmall.Height / 2))
                     End If
                     mreg.Exclude(QPath.MakeElipse(rectSmall))
-                Case 1
+                Case EndDotTypes.Crosshairs
                     mreg.Union(QPath.MakeElipse(Rect))
                     ' The crosshair cut is a quarter of the handle size wide.
                     mreg.Exclude(QPath.MakeCrosshairs(Rect, CInt(iSize / 4)))
-                Case 3
+                Case EndDotTypes.HalfSquare
                     mreg.Union(QPath.MakeHalfSquare(Rect))
             End Select
             Using sb As New SolidBrush(pbHandleColor.BackColor)
@@ -655,7 +655,7 @@ Public Class frmOptions
 #End Region
 #Region "other options"
     Private Sub txtHashFreq_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHashFreq.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
@@ -663,12 +663,12 @@ Public Class frmOptions
         pboxReadout.Invalidate()
     End Sub
     Private Sub txtMajorFreq_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMajorFreq.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
     Private Sub txtOpacity_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOpacity.KeyPress
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back) Then
             e.Handled = True
         End If
     End Sub
