@@ -252,7 +252,7 @@ Public Class frmOptions
         ' value 2. The selection below is set by index, while RefreshAllConfigs reads ItemValue.
         cmbMinLoc.Items.Add(New qListItem("Bottom left corner of work area", MinimizeLocs.BottomLeft))
         cmbMinLoc.Items.Add(New qListItem("Bottom right corner of work area", MinimizeLocs.BottomRight))
-        '1. test if any of the four minimize points match the current default
+        'test if any of the four minimize points match the current default
         If ParentForm.Configs.MinimizePoint.Equals(MinPoint(MinimizeLocs.TopLeft)) Then
             cmbMinLoc.SelectedIndex = 0
         ElseIf ParentForm.Configs.MinimizePoint.Equals(MinPoint(MinimizeLocs.TopRight)) Then
