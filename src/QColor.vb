@@ -27,7 +27,7 @@ Public Class QColor
   ''' With _choose set, every read opens a modal color dialog. Cancelling keeps the previous
   ''' color, but custom colors are written back to UColors either way.
   ''' </summary>
-  Public ReadOnly Property [Color]() As Color
+  Public ReadOnly Property Color() As Color
     Get
       If _choose Then
         Using ColorDialog As New System.Windows.Forms.ColorDialog
@@ -45,7 +45,7 @@ Public Class QColor
     End Get
   End Property
 
-  Public ReadOnly Property [Name]() As String
+  Public ReadOnly Property Name() As String
     Get
       Return _name
     End Get

@@ -1,37 +1,37 @@
 Option Strict On
 
 Public Class QColors
-  Public Shared ReadOnly Property [Red]() As Color
+  Public Shared ReadOnly Property Red() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#cc0000")
     End Get
   End Property
 
-  Public Shared ReadOnly Property [Black]() As Color
+  Public Shared ReadOnly Property Black() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#000000")
     End Get
   End Property
 
-  Public Shared ReadOnly Property [White]() As Color
+  Public Shared ReadOnly Property White() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#ffffff")
     End Get
   End Property
 
-  Public Shared ReadOnly Property [Grey]() As Color
+  Public Shared ReadOnly Property Grey() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#b0b0b0")
     End Get
   End Property
 
-  Public Shared ReadOnly Property [Pink]() As Color
+  Public Shared ReadOnly Property Pink() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#ff00ff")
     End Get
   End Property
 
-  Public Shared ReadOnly Property [Green]() As Color
+  Public Shared ReadOnly Property Green() As Color
     Get
       Return System.Drawing.ColorTranslator.FromHtml("#00ff00")
     End Get
@@ -41,7 +41,7 @@ Public Class QColors
   ''' Reflection returns every public property of this class, so each one must return a Color, and
   ''' its name becomes the QColor name. Property order is not guaranteed.
   ''' </summary>
-  Public Shared Function [StandardColors]() As Microsoft.VisualBasic.Collection
+  Public Shared Function StandardColors() As Microsoft.VisualBasic.Collection
     Dim colorNew As New Microsoft.VisualBasic.Collection
     Dim oProp As System.Reflection.PropertyInfo
     Dim oProps() As System.Reflection.PropertyInfo

@@ -20,14 +20,14 @@ Public Class QDotset
     End Get
   End Property
 
-  Public ReadOnly Property [Value]() As Single
+  Public ReadOnly Property Value() As Single
     Get
       Return _value
     End Get
   End Property
 
 
-  Public ReadOnly Property [Setter]() As DotSetters
+  Public ReadOnly Property Setter() As DotSetters
     Get
       Return _setter
     End Get

@@ -20,13 +20,13 @@ Public Class QSetting
     _value = oValue
   End Sub
 
-  Public ReadOnly Property [KeyName]() As String
+  Public ReadOnly Property KeyName() As String
     Get
       Return _keyname
     End Get
   End Property
 
-  Public Property [KeyValue]() As Object
+  Public Property KeyValue() As Object
     Get
       Return _value
     End Get
