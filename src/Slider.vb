@@ -116,18 +116,18 @@ Public Class Slider
 
         If (Not _moving) Then Exit Sub
 
-        Dim auxX As Integer = e.X + _cursoroff.X
+        Dim tipX As Integer = e.X + _cursoroff.X
 
         ' Clamps the tip so half the thumb width always stays inside the control.
-        If (auxX < _thumbwidth / 2) Then
-            auxX = CInt(_thumbwidth / 2)
-        ElseIf (auxX > Width - _thumbwidth / 2) Then
-            auxX = CInt(Width - _thumbwidth / 2)
+        If (tipX < _thumbwidth / 2) Then
+            tipX = CInt(_thumbwidth / 2)
+        ElseIf (tipX > Width - _thumbwidth / 2) Then
+            tipX = CInt(Width - _thumbwidth / 2)
         End If
 
         ' The event is raised only when the position really changes.
-        If (auxX <> _sliderpoint.X) Then
-            _sliderpoint.X = auxX
+        If (tipX <> _sliderpoint.X) Then
+            _sliderpoint.X = tipX
             UpdateMe()
             RaiseEvent ThumbMoved()
         End If

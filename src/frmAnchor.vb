@@ -7,8 +7,8 @@ Public Class frmAnchor
     Private _scaledividend As Single
     Private _showunits As Boolean
     Private _scaleformloc As Rectangle
-    Private _sfocolor As Color
-    Private _sfecolor As Color
+    Private _scaleorigincolor As Color
+    Private _scaleendcolor As Color
     Private _minimized As Boolean
     Private _restorepoint As Point
     Private _minpoint As Point
@@ -139,8 +139,8 @@ Public Class frmAnchor
         _controllerloc.X = -1
         _scaleformloc.X = -1
         _previousloc.X = -1
-        _sfocolor = QColors.Red
-        _sfecolor = QColors.Green
+        _scaleorigincolor = QColors.Red
+        _scaleendcolor = QColors.Green
         RefreshConfigs()
         ' A key stored for another version of the program asks for a new one.
         If QReg.Registered = False AndAlso QReg.OldKey <> "" Then
@@ -321,8 +321,8 @@ Public Class frmAnchor
             _scaleformloc.Height = frm.Height
         End If
         frm.Bounds = _scaleformloc
-        frm.OriginColor = _sfocolor
-        frm.ScaleEndColor = _sfecolor
+        frm.OriginColor = _scaleorigincolor
+        frm.ScaleEndColor = _scaleendcolor
         frm.ScaleUnits = _scaleunits
         frm.PixelVal = _scalepixels
         frm.EqualsVal = _scaledividend
@@ -341,8 +341,8 @@ Public Class frmAnchor
         ' Bounds and colors are kept even when the dialog is cancelled, so the next opening reuses
         ' them.
         _scaleformloc = frm.Bounds
-        _sfocolor = frm.OriginColor
-        _sfecolor = frm.ScaleEndColor
+        _scaleorigincolor = frm.OriginColor
+        _scaleendcolor = frm.ScaleEndColor
         frm.Dispose()
     End Sub
 

@@ -475,12 +475,12 @@ Public Class frmOptions
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         Dim iSizeCenter As Integer = CInt(txtCenterSize.Text)
         Dim iSizeBase As Integer = CInt(txtBaseSize.Text)
-        Dim ptu As New Point(CInt(pboxBase.Width / 2), CInt(pboxBase.Height / 2))
+        Dim ptMiddle As New Point(CInt(pboxBase.Width / 2), CInt(pboxBase.Height / 2))
         Dim iRect As Integer
         Dim rectCenter As Rectangle
         iRect = CInt(iSizeCenter / 2)
-        rectCenter.X = ptu.X - iRect
-        rectCenter.Y = ptu.Y - iRect
+        rectCenter.X = ptMiddle.X - iRect
+        rectCenter.Y = ptMiddle.Y - iRect
         rectCenter.Width = iSizeCenter
         rectCenter.Height = iSizeCenter
         ' The base is kept at least 4 px wider than the center so a ring stays visible. For
@@ -488,8 +488,8 @@ Public Class frmOptions
         If iSizeBase < iSizeCenter + 4 Then iSizeBase = iSizeCenter + 4
         iRect = CInt(iSizeBase / 2)
         Dim rectBase As Rectangle
-        rectBase.X = ptu.X - iRect
-        rectBase.Y = ptu.Y - iRect
+        rectBase.X = ptMiddle.X - iRect
+        rectBase.Y = ptMiddle.Y - iRect
         rectBase.Width = iSizeBase
         rectBase.Height = iSizeBase
 
@@ -547,12 +547,12 @@ Public Class frmOptions
     Private Sub pboxHandle_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pboxHandle.Paint
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         Dim iSize As Integer = CInt(txtHandleSize.Text)
-        Dim ptu As New Point(CInt(pboxHandle.Width / 2), CInt(pboxHandle.Height / 2))
+        Dim ptMiddle As New Point(CInt(pboxHandle.Width / 2), CInt(pboxHandle.Height / 2))
         Dim Rect As Rectangle
         Dim iRect As Integer
         iRect = CInt(iSize / 2)
-        Rect.X = ptu.X - iRect
-        Rect.Y = ptu.Y - iRect
+        Rect.X = ptMiddle.X - iRect
+        Rect.Y = ptMiddle.Y - iRect
         Rect.Width = iSize
         Rect.Height = iSize
 
@@ -574,13 +574,13 @@ Public Class frmOptions
                     If iSmall < Rect.Width - iMinimum Then
                         rectSmall.Width = iSmall
                         rectSmall.Height = iSmall
-                        rectSmall.X = CInt(ptu.X - (iSmall / 2))
-                        rectSmall.Y = CInt(ptu.Y - (iSmall / 2))
+                        rectSmall.X = CInt(ptMiddle.X - (iSmall / 2))
+                        rectSmall.Y = CInt(ptMiddle.Y - (iSmall / 2))
                     Else
                         rectSmall.Width = Rect.Width - iMinimum
                         rectSmall.Height = Rect.Width - iMinimum
-                        rectSmall.X = CInt(ptu.X - (rectSmall.Width / 2))
-                        rectSmall.Y = CInt(ptu.Y - (rectSmall.Height / 2))
+                        rectSmall.X = CInt(ptMiddle.X - (rectSmall.Width / 2))
+                        rectSmall.Y = CInt(ptMiddle.Y - (rectSmall.Height / 2))
                     End If
                     mreg.Exclude(QPath.MakeElipse(rectSmall))
                 Case EndDotTypes.Crosshairs
