@@ -266,7 +266,6 @@ Public Class frmOptions
             ' matches no corner, for example after the owner has moved, falls back to top left.
             cmbMinLoc.SelectedIndex = 0
         End If
-        If ParentForm.Configs.MinToTaskbar Then pnlMinLoc.Enabled = False
         cboCrossEnd.Checked = ParentForm.Configs.CrossOnMoveEnd
         cboFade.Checked = ParentForm.Configs.FadeOnMove
         txtSigdigits.Text = CStr(ParentForm.Configs.ReadoutPrecision)
