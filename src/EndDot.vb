@@ -400,7 +400,7 @@ Partial Public Class EndDot
     End Function
 
     Private Sub HandleMyMenu(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim menuTag As QTag = DirectCast(DirectCast(sender, ToolStripMenuItem).Tag, QTag)
+        Dim menuTag As QTag = QTag.FromMenuItem(sender)
         Select Case menuTag.EnumedItem
             Case MenuItems.DotColorChange
                 DotColor = DirectCast(menuTag.ItemValue, QColor).Color

@@ -293,7 +293,7 @@ Partial Public Class RuleLine
     Private Sub HandleMyMenu(ByVal sender As Object, ByVal e As EventArgs)
         'get the passed "Tag" and assign to a Qtag  object to expose the
         'ItemValue property
-        Dim qt As QTag = DirectCast(DirectCast(sender, ToolStripMenuItem).Tag, QTag)
+        Dim qt As QTag = QTag.FromMenuItem(sender)
         Select Case qt.EnumedItem
             Case MenuItems.LineColorChange
                 LineColor = CType(qt.ItemValue, QColor).Color
